@@ -43,9 +43,7 @@ Public Class Form1
     End Sub
 
     Private Sub RemoveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveButton.Click
-        If ListBox1.SelectedItem IsNot Nothing Then
-            FileManager1.RemoveFile(ListBox1.SelectedItem)
-        End If
+        FileManager1.RemoveFile(ListBox1.SelectedItem)
     End Sub
 
     Private Sub UpButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpButton.Click
