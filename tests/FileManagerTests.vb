@@ -4,12 +4,8 @@ Imports Xunit
 Public Class FileManagerTests
 
     Private Function ManagerWithFiles(ByVal ParamArray names() As String) As FileManager
-        Dim folder As String = NewFolder()
         Dim manager As New FileManager()
-        For Each name As String In names
-            File.WriteAllText(Path.Combine(folder, name), name)
-            manager.AddFile(Path.Combine(folder, name))
-        Next
+        AddFiles(manager, names)
         Return manager
     End Function
 

@@ -1,4 +1,3 @@
-Imports System.IO
 Imports System.Windows.Forms
 Imports Xunit
 
@@ -8,11 +7,7 @@ Public Class Form1Tests
     Public Sub MainWindowListsFilesAndShowsProgressWhileWorking()
         Dim form As Form1 = PDFStapler.My.MyProject.Forms.Form1
         form.Show()
-        Dim folder As String = NewFolder()
-        For Each name As String In {"b.pdf", "a.pdf"}
-            File.WriteAllText(Path.Combine(folder, name), name)
-            form.FileManager1.AddFile(Path.Combine(folder, name))
-        Next
+        AddFiles(form.FileManager1, "b.pdf", "a.pdf")
         Application.DoEvents()
         Assert.Equal({"b.pdf", "a.pdf"}, form.ListBox1.Items.Cast(Of Object).Select(Function(item) item.ToString()))
         Assert.False(form.WorkingMessageBox1.Visible)

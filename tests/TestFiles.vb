@@ -16,6 +16,17 @@ Friend Module TestFiles
     End Function
 
     ''' <summary>
+    ''' Writes a small file of each name in a new folder and adds it to the manager, in order.
+    ''' </summary>
+    Friend Sub AddFiles(ByVal manager As FileManager, ByVal ParamArray names() As String)
+        Dim folder As String = NewFolder()
+        For Each name As String In names
+            File.WriteAllText(Path.Combine(folder, name), name)
+            manager.AddFile(Path.Combine(folder, name))
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Writes a PDF with one page of each size, in order.
     ''' </summary>
     Friend Function MakePDF(ByVal fileName As String, ByVal ParamArray pageSizes() As Rectangle) As String
