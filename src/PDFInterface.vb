@@ -113,6 +113,7 @@ Public Class PDFInterface
        
         Select Case (CType(e.Argument, BackgroundWorkerArgument)).FunctionName
             Case "Staple"
+                Dim outputStream As System.IO.FileStream = Nothing
                 Try
                     Dim theFile As String = (CType(e.Argument, BackgroundWorkerArgument)).DestFile
                     Dim fileNames As New List(Of String)
@@ -130,9 +131,10 @@ Public Class PDFInterface
                     Dim reader As New iTextSharp.text.pdf.PdfReader(fileNameArray(0))
                     Dim numberOfPages As Integer = reader.NumberOfPages
                     Dim document As New iTextSharp.text.Document(reader.GetPageSizeWithRotation(1))
+                    outputStream = New System.IO.FileStream(theFile, System.IO.FileMode.Create)
                     Dim writer As iTextSharp.text.pdf.PdfWriter = _
                     iTextSharp.text.pdf.PdfWriter.GetInstance(document, _
-                    New System.IO.FileStream(theFile, System.IO.FileMode.Create))
+                    outputStream)
                     document.Open()
                     Dim cb As iTextSharp.text.pdf.PdfContentByte = writer.DirectContent
                     Dim page As iTextSharp.text.pdf.PdfImportedPage
@@ -168,6 +170,7 @@ Public Class PDFInterface
                         End While
                         fileCount += 1
                         If fileCount < fileNames.Count Then
+                            reader.Close()
                             reader = New iTextSharp.text.pdf.PdfReader(fileNames(fileCount))
                             numberOfPages = reader.NumberOfPages
                         End If
@@ -175,10 +178,12 @@ Public Class PDFInterface
                     End While
                     document.Close()
                     writer.Close()
+                    reader.Close()
                     e.Result = CompleteData
                 Catch ex As Exception
                     ' Failures travel back in e.Result instead of being rethrown, so e.Error stays
-                    ' Nothing for them.
+                    ' Nothing for them. The output file is closed so that it is not left locked.
+                    If Not IsNothing(outputStream) Then outputStream.Close()
                     CompleteData.ExceptionRaised = True
                     CompleteData.RaisedException = ex
                     e.Result = CompleteData
@@ -220,7 +225,7 @@ Public Class PDFInterface
     ''' </summary>
     Public Sub OpenFile(ByVal theFileName As String)
         'this opens the output if the option is selected
-        Dim aFile As String = theFileName.Replace("\", "\\")
+        Dim aFile As String = theFileName
 
         System.Diagnostics.Process.Start(aFile)
     End Sub

@@ -62,9 +62,11 @@ Public Class PDFInterfaceTests
         Dim folder As String = NewFolder()
         Dim notPDF As String = Path.Combine(folder, "text.pdf")
         File.WriteAllText(notPDF, "not a PDF")
+        Dim good As String = MakePDF(Path.Combine(folder, "good.pdf"), New Rectangle(200, 300))
         Dim destination As String = Path.Combine(folder, "out.pdf")
 
-        For Each files As Collection(Of PDFFile) In {New Collection(Of PDFFile), New Collection(Of PDFFile) From {New PDFFile(notPDF)}}
+        For Each files As Collection(Of PDFFile) In {New Collection(Of PDFFile), New Collection(Of PDFFile) From {New PDFFile(notPDF)},
+                                                     New Collection(Of PDFFile) From {New PDFFile(good), New PDFFile(notPDF)}}
             Dim e As New DoWorkEventArgs(New BackgroundWorkerArgument("Staple", files, destination, True))
             Call New PDFInterface().BackgroundWorker1_DoWork(Nothing, e)
 
@@ -73,6 +75,8 @@ Public Class PDFInterfaceTests
             Assert.NotNull(result.RaisedException)
             Assert.Equal(destination, result.FileToOpen)
         Next
+        ' The last merge failed after the output was created; it must not be left open.
+        File.Open(destination, FileMode.Open, FileAccess.Write).Close()
     End Sub
 
 End Class
