@@ -13,7 +13,7 @@ Public Class PDFInterface
     Private _progressPercent As String
     Private _progressBarValue As Integer
     Private _progressBarMax As Integer
-    Friend WithEvents _BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
 
     Public Event PropertyChanged(ByVal sender As Object, _
     ByVal e As System.ComponentModel.PropertyChangedEventArgs) _
@@ -89,9 +89,9 @@ Public Class PDFInterface
         ProgressMessage = "Unknown"
         ' This yields "0%", since 0 / 100 * 100 is 0.
         ProgressPercent = ProgressBarValue / ProgressBarMax * 100 & "%"
-        _BackgroundWorker1 = New System.ComponentModel.BackgroundWorker
-        _BackgroundWorker1.WorkerReportsProgress = True
-        _BackgroundWorker1.WorkerSupportsCancellation = True
+        BackgroundWorker1 = New System.ComponentModel.BackgroundWorker
+        BackgroundWorker1.WorkerReportsProgress = True
+        BackgroundWorker1.WorkerSupportsCancellation = True
     End Sub
 
     Public Sub StaplePDFFiles(ByVal thePDFFiles As Collections.ObjectModel.Collection(Of PDFFile), ByVal theDestFile As String, _
@@ -100,13 +100,13 @@ Public Class PDFInterface
         Dim destFileInfo As New FileInfo(theDestFile)
         ' The full path is resolved here, before the worker starts. RunWorkerAsync throws while a
         ' previous merge is still running.
-        _BackgroundWorker1.RunWorkerAsync(New BackgroundWorkerArgument("Staple", thePDFFiles, destFileInfo.FullName, openFileAfter))
+        BackgroundWorker1.RunWorkerAsync(New BackgroundWorkerArgument("Staple", thePDFFiles, destFileInfo.FullName, openFileAfter))
     End Sub
     ''' <summary>
     ''' Runs on a worker thread, so progress reaches the bound properties only through
     ''' ReportProgress.
     ''' </summary>
-    Public Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles _BackgroundWorker1.DoWork
+    Public Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' Built before the Try so the completion handler always gets the output path and open
         ' flag.
         Dim CompleteData As New BackgroundWorkerComplete((CType(e.Argument, BackgroundWorkerArgument)).OpenFileAfterOpening, (CType(e.Argument, BackgroundWorkerArgument)).DestFile)
@@ -147,7 +147,7 @@ Public Class PDFInterface
                         progressInfo = New ProgressInformation("Importing file " & fileNames(fileCount) & "...", fileCount, fileNames.Count)
                         ' Reported before each file, so this stays below 100: with 4 files it is
                         ' 0, 25, 50, 75.
-                        _BackgroundWorker1.ReportProgress(fileCount / fileNames.Count * 100, progressInfo)
+                        BackgroundWorker1.ReportProgress(fileCount / fileNames.Count * 100, progressInfo)
 
                         Dim i As Integer = 0
                         While i < numberOfPages
@@ -194,7 +194,7 @@ Public Class PDFInterface
     ''' <summary>
     ''' If DoWork threw outside its Try, e.Error is set and no message is shown.
     ''' </summary>
-    Public Sub BackgroundWorker1_WorkComplete(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _BackgroundWorker1.RunWorkerCompleted
+    Public Sub BackgroundWorker1_WorkComplete(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         If IsNothing(e.Error) Then
             Dim CompleteData As BackgroundWorkerComplete = CType(e.Result, BackgroundWorkerComplete)
 
@@ -210,7 +210,7 @@ Public Class PDFInterface
         Working = False 'don't close the message box until a virus scanner isn't going to mess with the file
     End Sub
 
-    Public Sub BackgroundWorker1_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles _BackgroundWorker1.ProgressChanged
+    Public Sub BackgroundWorker1_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
         Dim myProgInfo As ProgressInformation = CType(e.UserState, ProgressInformation)
         ProgressMessage = myProgInfo.Message
         ' Max is set before Value so listeners already see the new maximum.
