@@ -24,7 +24,7 @@ Public Class BackgroundWorkerArgument
         End Get
     End Property
 
-    Public ReadOnly Property OpenFileAfterOpening As Boolean
+    Public ReadOnly Property OpenFileAfter As Boolean
         Get
             Return _openFileAfter
         End Get

@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class BackgroundWorkerComplete
     Private _openFile As Boolean
-    Private _fileToOpwn As String
+    Private _fileToOpen As String
     Private _exceptionRaised As Boolean
     Private _raisedException As Exception
 
@@ -16,7 +16,7 @@ Public Class BackgroundWorkerComplete
 
     Public ReadOnly Property FileToOpen As String
         Get
-            Return _fileToOpwn
+            Return _fileToOpen
         End Get
     End Property
 
@@ -43,6 +43,6 @@ Public Class BackgroundWorkerComplete
 
     Public Sub New(ByVal OpenFile As Boolean, ByVal theFileToOpen As String)
         _openFile = OpenFile
-        _fileToOpwn = theFileToOpen
+        _fileToOpen = theFileToOpen
     End Sub
 End Class

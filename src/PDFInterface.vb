@@ -109,7 +109,7 @@ Public Class PDFInterface
     Public Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' Built before the Try so the completion handler always gets the output path and open
         ' flag.
-        Dim CompleteData As New BackgroundWorkerComplete((CType(e.Argument, BackgroundWorkerArgument)).OpenFileAfterOpening, (CType(e.Argument, BackgroundWorkerArgument)).DestFile)
+        Dim CompleteData As New BackgroundWorkerComplete((CType(e.Argument, BackgroundWorkerArgument)).OpenFileAfter, (CType(e.Argument, BackgroundWorkerArgument)).DestFile)
        
         Select Case (CType(e.Argument, BackgroundWorkerArgument)).FunctionName
             Case "Staple"

@@ -6,7 +6,7 @@ Public Class ProgressInformation
 
     Private _message As String
     Private _progress As Integer
-    Private _maxProgess As Integer
+    Private _maxProgress As Integer
 
     Public ReadOnly Property Message
         Get
@@ -21,12 +21,12 @@ Public Class ProgressInformation
 
     Public ReadOnly Property MaxProgress As Integer
         Get
-            Return _maxProgess
+            Return _maxProgress
         End Get
     End Property
     Public Sub New(ByVal theMessage As String, ByVal theProgress As Integer, ByVal theMaxProgress As Integer)
         _message = theMessage
         _progress = theProgress
-        _maxProgess = theMaxProgress
+        _maxProgress = theMaxProgress
     End Sub
 End Class
