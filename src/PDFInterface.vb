@@ -225,9 +225,7 @@ Public Class PDFInterface
     ''' </summary>
     Public Sub OpenFile(ByVal theFileName As String)
         'this opens the output if the option is selected
-        Dim aFile As String = theFileName
-
-        System.Diagnostics.Process.Start(aFile)
+        System.Diagnostics.Process.Start(theFileName)
     End Sub
 
     Public Sub ChangeWorking()
